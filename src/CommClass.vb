@@ -12,7 +12,7 @@ Public Class CommClass
         Dim RetStr As String = ""
 
         Try
-            Dim request As HttpWebRequest = WebRequest.Create("https://www.livejournal.com/interface/flat")
+            Dim request As HttpWebRequest = WebRequest.Create(My.Settings.FlatInterfaceUrl)
             request.Method = "POST"
             request.ContentType = "application/x-www-form-urlencoded"
             request.ProtocolVersion = HttpVersion.Version10

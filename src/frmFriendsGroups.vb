@@ -65,7 +65,7 @@ Public Class frmFriendsGroups
         Dim gIDNum As UInt32
         Dim AddedToServer As Boolean = False
 
-        Using groupnameform As New frmGroupName
+        Using groupnameform As New frmUsername
             ' The limit is checked before the dialog opens, so the user isn't asked for a name
             ' that can't be used.
             If Groups.Count = 30 Then
@@ -137,7 +137,7 @@ Public Class frmFriendsGroups
     End Sub
 
     Private Sub btnRename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRename.Click
-        Using groupnameform As New frmGroupName
+        Using groupnameform As New frmUsername
             'Getting old group info:
             Dim gName As String
             gName = CType(lstGroups.Items.Item(lstGroups.SelectedIndex).Value, String)
