@@ -399,7 +399,7 @@ Public Class MessagesClass
         message.Append(String.Format("&howmany={0}", lastn))
         If bBeforeDate Then
             ' Month and day are padded to two digits, so month 3 becomes "03".
-            message.Append(String.Format("&beforedate={0}-{1}-{2}00:00:00", dBeforeDate.Year, dBeforeDate.Month.ToString.PadLeft(2, "0"), dBeforeDate.Day.ToString.PadLeft(2, "0")))
+            message.Append(String.Format("&beforedate={0}-{1}-{2} 00:00:00", dBeforeDate.Year, dBeforeDate.Month.ToString.PadLeft(2, "0"), dBeforeDate.Day.ToString.PadLeft(2, "0")))
         End If
         Dim oReturned As ListDictionary = MessagesClass.SubmitMessage(message)
         Return oReturned

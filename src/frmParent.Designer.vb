@@ -135,7 +135,7 @@ Partial Class frmParent
         Me.grdFriends.ReadOnly = True
         Me.grdFriends.RowHeadersVisible = False
         Me.grdFriends.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.grdFriends.Size = New System.Drawing.Size(400, 654)
+        Me.grdFriends.Size = New System.Drawing.Size(520, 654)
         Me.grdFriends.TabIndex = 1
         '
         'colFriend
