@@ -56,7 +56,7 @@ Partial Class frmParent
         Me.mnuMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuJournal, Me.mnuFriends})
         Me.mnuMain.Location = New System.Drawing.Point(0, 0)
         Me.mnuMain.Name = "mnuMain"
-        Me.mnuMain.Size = New System.Drawing.Size(1000, 24)
+        Me.mnuMain.Size = New System.Drawing.Size(1240, 24)
         Me.mnuMain.TabIndex = 0
         '
         'mnuFile
@@ -135,7 +135,7 @@ Partial Class frmParent
         Me.grdFriends.ReadOnly = True
         Me.grdFriends.RowHeadersVisible = False
         Me.grdFriends.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.grdFriends.Size = New System.Drawing.Size(520, 654)
+        Me.grdFriends.Size = New System.Drawing.Size(520, 814)
         Me.grdFriends.TabIndex = 1
         '
         'colFriend
@@ -204,9 +204,9 @@ Partial Class frmParent
         'sspStatus
         '
         Me.sspStatus.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.sspNotice})
-        Me.sspStatus.Location = New System.Drawing.Point(0, 678)
+        Me.sspStatus.Location = New System.Drawing.Point(0, 838)
         Me.sspStatus.Name = "sspStatus"
-        Me.sspStatus.Size = New System.Drawing.Size(1000, 22)
+        Me.sspStatus.Size = New System.Drawing.Size(1240, 22)
         Me.sspStatus.TabIndex = 2
         '
         'sspNotice
@@ -222,7 +222,7 @@ Partial Class frmParent
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1000, 700)
+        Me.ClientSize = New System.Drawing.Size(1240, 860)
         Me.Controls.Add(Me.grdFriends)
         Me.Controls.Add(Me.sspStatus)
         Me.Controls.Add(Me.mnuMain)
