@@ -11,6 +11,8 @@ Public NotInheritable Class Ui
     Private Shared ReadOnly Answered As New List(Of Form)
     ''' <summary>The texts of the message boxes shown, oldest first.</summary>
     Public Shared ReadOnly Messages As New List(Of String)
+    ''' <summary>An exception thrown in a handler or an event while a test ran; Run throws it.</summary>
+    Private Shared _failure As Exception
     ''' <summary>The answer every message box gets.</summary>
     Public Shared Reply As DialogResult = DialogResult.Yes
 
@@ -20,6 +22,7 @@ Public NotInheritable Class Ui
         Dim ready As New ManualResetEvent(False)
         Dim thread As New Thread(
             Sub()
+                AddHandler Application.ThreadException, Sub(s, e) _failure = If(_failure, e.Exception)
                 _invoker = New Control()
                 Dim handle As IntPtr = _invoker.Handle
                 Dim watcher As New System.Windows.Forms.Timer With {.Interval = 30}
@@ -40,19 +43,20 @@ Public NotInheritable Class Ui
         End Get
     End Property
 
-    ''' <summary>Runs the action on the UI thread and waits for it.</summary>
+    ''' <summary>Runs the action on the UI thread and waits for it, at most a minute.</summary>
     Public Shared Sub Run(ByVal action As Action)
         Start()
-        Dim failure As Exception = Nothing
-        _invoker.Invoke(New MethodInvoker(
+        _failure = Nothing
+        Dim done As IAsyncResult = _invoker.BeginInvoke(New MethodInvoker(
             Sub()
                 Try
                     action()
                 Catch ex As Exception
-                    failure = ex
+                    _failure = If(_failure, ex)
                 End Try
             End Sub))
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        If Not done.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(1)) Then Throw New TimeoutException("The UI thread did not finish.")
+        If _failure IsNot Nothing Then Throw New Exception(_failure.Message, _failure)
     End Sub
 
     ''' <summary>
@@ -67,7 +71,12 @@ Public NotInheritable Class Ui
                          Dim once As New System.Windows.Forms.Timer With {.Interval = 1}
                          AddHandler once.Tick, Sub()
                                                    once.Stop()
-                                                   handler(DirectCast(f, T))
+                                                   Try
+                                                       handler(DirectCast(f, T))
+                                                   Catch ex As Exception
+                                                       _failure = If(_failure, ex)
+                                                       f.Close()
+                                                   End Try
                                                End Sub
                          once.Start()
                          Return True

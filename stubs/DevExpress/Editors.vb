@@ -85,10 +85,13 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
-        ''' <summary>True while the box has the keyboard focus.</summary>
+        ''' <summary>
+        ''' True while the box has the keyboard focus, also while a dialog opened from its form is
+        ''' shown and until the focus is back (Mono gives it back only after the dialog has closed).
+        ''' </summary>
         Public ReadOnly Property EditorContainsFocus As Boolean
             Get
-                Return Focused
+                Return Focused OrElse (FindForm() IsNot Nothing AndAlso FindForm().ActiveControl Is Me)
             End Get
         End Property
 
