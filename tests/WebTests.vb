@@ -1,0 +1,27 @@
+Imports MultiLJ
+
+''' <summary>Job 12: the journal web window.</summary>
+Public Class WebTests
+    Inherits ServerTest
+
+    <Fact>
+    Public Sub ViewJournalOpensSelectedUsersJournalOrOwn()
+        Dim urls As New List(Of String)
+        Ui.Run(Sub()
+                   Ui.Login("alice", "secret")
+                   Ui.Row("bob").Selected = True
+                   Ui.Parent.mnuViewJournal.PerformClick()
+                   Dim web As frmWeb = Ui.Child(Of frmWeb)()
+                   urls.Add(web.txtUrl.Text)
+                   ' The cache calls reach the wininet stand-in; the browser renders nothing under Mono.
+                   web.btnRefresh.PerformClick()
+                   web.btnBack.PerformClick()
+                   web.btnForward.PerformClick()
+                   web.btnStop.PerformClick()
+                   Ui.Parent.grdFriends.ClearSelection()
+                   Ui.Parent.mnuViewJournal.PerformClick()
+                   urls.Add(Ui.Child(Of frmWeb)().txtUrl.Text)
+               End Sub)
+        Assert.Equal({"http://bob.livejournal.com/", "http://alice.livejournal.com/"}, urls)
+    End Sub
+End Class
