@@ -34,6 +34,7 @@ Public Class PostTests
                    post.txtPost.Text = "Body & more"
                    post.cboMood.Text = "tired"
                    post.cboUserPics.Text = "thinking"
+                   Assert.Same(Ui.Parent.UserPics("thinking"), post.imgUserPics.Image)
                    post.radSecurity.SelectedIndex = 3
                    Assert.True(post.lstGroups.Enabled)
                    post.lstGroups.Items("Work").CheckState = CheckState.Checked
