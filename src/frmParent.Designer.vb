@@ -56,7 +56,7 @@ Partial Class frmParent
         Me.mnuMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuJournal, Me.mnuFriends})
         Me.mnuMain.Location = New System.Drawing.Point(0, 0)
         Me.mnuMain.Name = "mnuMain"
-        Me.mnuMain.Size = New System.Drawing.Size(1240, 24)
+        Me.mnuMain.Size = New System.Drawing.Size(1200, 24)
         Me.mnuMain.TabIndex = 0
         '
         'mnuFile
@@ -206,7 +206,7 @@ Partial Class frmParent
         Me.sspStatus.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.sspNotice})
         Me.sspStatus.Location = New System.Drawing.Point(0, 838)
         Me.sspStatus.Name = "sspStatus"
-        Me.sspStatus.Size = New System.Drawing.Size(1240, 22)
+        Me.sspStatus.Size = New System.Drawing.Size(1200, 22)
         Me.sspStatus.TabIndex = 2
         '
         'sspNotice
@@ -222,7 +222,7 @@ Partial Class frmParent
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1240, 860)
+        Me.ClientSize = New System.Drawing.Size(1200, 860)
         Me.Controls.Add(Me.grdFriends)
         Me.Controls.Add(Me.sspStatus)
         Me.Controls.Add(Me.mnuMain)
