@@ -117,10 +117,11 @@ Public Class frmParent
     End Sub
 
     Private Sub mnuEditColors_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditColors.Click
-        If SelectedUser() Is Nothing Then Exit Sub
+        Dim user As String = SelectedUser()
+        If user Is Nothing Then Exit Sub
         Dim row As DataGridViewRow = grdFriends.SelectedRows(0)
         Using frm As New frmEditUser
-            frm.txtUsername.Text = SelectedUser()
+            frm.txtUsername.Text = user
             frm.txtBgColor.EditValue = ColorTranslator.FromHtml(row.Cells("colBgColor").Value)
             frm.txtFgColor.EditValue = ColorTranslator.FromHtml(row.Cells("colFgColor").Value)
             frm.ShowDialog(Me)
