@@ -284,7 +284,7 @@ Public Class MessagesClass
             message.Append("&prop_opt_preformatted=1")
         End If
         If tags.Length > 0 Then
-            message.Append(String.Format("&prop_taglist={0}", tags))
+            message.Append(String.Format("&prop_taglist={0}", ConvertString(tags)))
         End If
         message.Append(String.Format("&usejournal={0}", journal))
 
@@ -367,7 +367,7 @@ Public Class MessagesClass
             message.Append("&prop_opt_preformatted=0")
         End If
         If tags.Length > 0 Then
-            message.Append(String.Format("&prop_taglist={0}", tags))
+            message.Append(String.Format("&prop_taglist={0}", ConvertString(tags)))
         Else
             message.Append("&prop_taglist=")
         End If

@@ -41,9 +41,11 @@ Public Class HistoryTests
                    Assert.Equal("Only for friends.", post.txtPost.Text)
                    Assert.Equal("Friends", post.cboSecurity.Text)
                    post.txtSubject.Text = "Changed"
+                   post.cboTags.Text = "r&d"
                    post.btnPost.PerformClick()
                    Assert.Equal({"2026-12-01 18:00:00  |  Changed", "2026-11-20 09:30:00  |  First post"}, Lines(history))
-                   Assert.Equal({"usemask", "1"}, {PostTests.Newest()("events_1_security"), PostTests.Newest()("events_1_allowmask")})
+                   Dim entry As ListDictionary = PostTests.Newest()
+                   Assert.Equal({"usemask", "1", "r&d"}, {entry("events_1_security"), entry("events_1_allowmask"), entry("prop:taglist")})
 
                    history.lstEvents.SelectedIndex = 1
                    Ui.Reply = DialogResult.No
