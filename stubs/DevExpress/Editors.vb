@@ -199,7 +199,7 @@ Namespace DevExpress.XtraEditors
         End Property
     End Class
 
-    ''' <summary>A date picker whose EditValue is Nothing until a date is set or picked.</summary>
+    ''' <summary>A date picker whose EditValue is Nothing until a date is set or picked; DateTime is the date it shows.</summary>
     Public Class DateEdit
         Inherits DateTimePicker
         Private _editValue As Object
@@ -218,7 +218,7 @@ Namespace DevExpress.XtraEditors
 
         Public ReadOnly Property DateTime As Date
             Get
-                Return If(_editValue Is Nothing, Date.MinValue, Value)
+                Return Value
             End Get
         End Property
 
