@@ -27,6 +27,7 @@ Public Class PostTests
     <Fact>
     Public Sub NewPostSendsEveryField()
         Dim entry As ListDictionary = Nothing
+        Dim shown As Date
         Ui.Run(Sub()
                    Dim post As frmPost = NewPost()
                    Assert.Equal({"alice", "techcomm"}, post.cboJournal.Items.Cast(Of Object)())
@@ -41,20 +42,21 @@ Public Class PostTests
                    post.cboScreenReplies.Text = "Screen All"
                    post.cboAdult.Text = "concepts"
                    post.cboOptions.Properties.Items("Comments disabled").CheckState = CheckState.Checked
-                   post.cboTags.Text = "a,b"
+                   post.cboTags.Text = "c++, r&d"
+                   ' Backdated with the date the box shows, left as it is.
                    post.chkBackdate.Checked = True
-                   post.dtpBackdate.EditValue = New Date(2026, 1, 2, 3, 4, 0)
+                   shown = post.dtpBackdate.Value
                    post.btnPost.PerformClick()
                    Assert.True(post.IsDisposed)
                    entry = Newest()
                End Sub)
         Assert.Equal("Hello+there", entry("events_1_subject"))
         Assert.Equal("Body+%26+more", entry("events_1_event"))
-        Assert.Equal("2026-01-02 03:04:00", entry("events_1_eventtime"))
+        Assert.Equal(shown.ToString("yyyy-MM-dd HH:mm:00"), entry("events_1_eventtime"))
         ' Custom security: the Work group is group 2, so bit 2.
         Assert.Equal("usemask", entry("events_1_security"))
         Assert.Equal("4", entry("events_1_allowmask"))
-        Assert.Equal({"tired", "2", "thinking", "A", "concepts", "1", "a,b", "1"},
+        Assert.Equal({"tired", "2", "thinking", "A", "concepts", "1", "c++, r&d", "1"},
                      {entry("prop:current_mood"), entry("prop:current_moodid"), entry("prop:picture_keyword"), entry("prop:opt_screening"),
                       entry("prop:adult_content"), entry("prop:opt_nocomments"), entry("prop:taglist"), entry("prop:opt_backdated")})
         Assert.Null(entry("prop:hasscreened"))
