@@ -46,12 +46,14 @@ Namespace DevExpress.XtraEditors
 
         Private Sub Rebuild(ByVal sender As Object, ByVal e As EventArgs)
             _syncing = True
+            BeginUpdate()
             Try
                 MyBase.Items.Clear()
                 For Each it As CheckedListBoxItem In _items
                     MyBase.Items.Add(it, it.CheckState)
                 Next
             Finally
+                EndUpdate()
                 _syncing = False
             End Try
         End Sub
@@ -230,6 +232,9 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         Protected Overrides Function PopupContent() As Control
+            ' In the edit's font, wide enough for the longest item beside its check box.
+            _list.Font = Font
+            _list.Width = (From it In _list.Items Select TextRenderer.MeasureText(it.ToString(), _list.Font).Width).DefaultIfEmpty(150).Max() + 30
             Return _list
         End Function
     End Class
