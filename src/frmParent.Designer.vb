@@ -31,6 +31,7 @@ Partial Class frmParent
         Me.mnuRefresh = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuAdd = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuEditColors = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuViewFriendJournal = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuDelete = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuFriendsGroups = New System.Windows.Forms.ToolStripMenuItem
         Me.grdFriends = New System.Windows.Forms.DataGridView
@@ -93,7 +94,7 @@ Partial Class frmParent
         '
         'mnuFriends
         '
-        Me.mnuFriends.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuRefresh, Me.mnuAdd, Me.mnuEditColors, Me.mnuDelete, Me.mnuFriendsGroups})
+        Me.mnuFriends.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuRefresh, Me.mnuAdd, Me.mnuEditColors, Me.mnuViewFriendJournal, Me.mnuDelete, Me.mnuFriendsGroups})
         Me.mnuFriends.Name = "mnuFriends"
         Me.mnuFriends.Text = "F&riends"
         '
@@ -111,6 +112,11 @@ Partial Class frmParent
         '
         Me.mnuEditColors.Name = "mnuEditColors"
         Me.mnuEditColors.Text = "&Edit Colors..."
+        '
+        'mnuViewFriendJournal
+        '
+        Me.mnuViewFriendJournal.Name = "mnuViewFriendJournal"
+        Me.mnuViewFriendJournal.Text = "&View Journal"
         '
         'mnuDelete
         '
@@ -250,6 +256,7 @@ Partial Class frmParent
     Friend WithEvents mnuRefresh As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuAdd As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuEditColors As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewFriendJournal As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuDelete As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuFriendsGroups As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents grdFriends As System.Windows.Forms.DataGridView

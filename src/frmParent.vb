@@ -100,8 +100,12 @@ Public Class frmParent
     End Sub
 
     Private Sub mnuViewJournal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewJournal.Click
+        ShowJournal(Username)
+    End Sub
+
+    Private Sub ShowJournal(ByVal user As String)
         Dim frm As New frmWeb
-        frm.BaseUrl = String.Format("http://{0}.livejournal.com/", If(SelectedUser(), Username))
+        frm.BaseUrl = String.Format("http://{0}.livejournal.com/", user)
         frm.MdiParent = Me
         frm.Show()
     End Sub
@@ -126,6 +130,12 @@ Public Class frmParent
             frm.txtFgColor.EditValue = ColorTranslator.FromHtml(row.Cells("colFgColor").Value)
             frm.ShowDialog(Me)
         End Using
+    End Sub
+
+    Private Sub mnuViewFriendJournal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewFriendJournal.Click
+        Dim user As String = SelectedUser()
+        If user Is Nothing Then Exit Sub
+        ShowJournal(user)
     End Sub
 
     Private Sub mnuDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDelete.Click

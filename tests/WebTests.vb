@@ -5,7 +5,7 @@ Public Class WebTests
     Inherits ServerTest
 
     <Fact>
-    Public Sub ViewJournalOpensSelectedUsersJournalOrOwn()
+    Public Sub ViewJournalOpensOwnJournalOrSelectedFriends()
         Dim urls As New List(Of String)
         Ui.Run(Sub()
                    Ui.Login("alice", "secret")
@@ -18,10 +18,13 @@ Public Class WebTests
                    web.btnBack.PerformClick()
                    web.btnForward.PerformClick()
                    web.btnStop.PerformClick()
-                   Ui.Parent.grdFriends.ClearSelection()
-                   Ui.Parent.mnuViewJournal.PerformClick()
+                   Ui.Parent.mnuViewFriendJournal.PerformClick()
                    urls.Add(Ui.Child(Of frmWeb)().txtUrl.Text)
+                   ' With no row selected the friend's item opens nothing.
+                   Ui.Parent.grdFriends.ClearSelection()
+                   Ui.Parent.mnuViewFriendJournal.PerformClick()
+                   Assert.Equal(2, Ui.Parent.MdiChildren.OfType(Of frmWeb)().Count())
                End Sub)
-        Assert.Equal({"http://bob.livejournal.com/", "http://alice.livejournal.com/"}, urls)
+        Assert.Equal({"http://alice.livejournal.com/", "http://bob.livejournal.com/"}, urls)
     End Sub
 End Class
