@@ -212,7 +212,7 @@ Namespace DevExpress.XtraEditors
     ''' <summary>Drops down a checked list of its items; the text lists the checked ones.</summary>
     Public Class CheckedComboBoxEdit
         Inherits PopupBaseEdit
-        Private ReadOnly _list As New CheckedListBoxControl With {.CheckOnClick = True, .Size = New Size(180, 80)}
+        Private ReadOnly _list As New CheckedListBoxControl With {.CheckOnClick = True, .Height = 80}
         Private ReadOnly _properties As RepositoryItemCheckedComboBoxEdit
 
         Public Sub New()
