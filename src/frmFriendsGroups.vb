@@ -121,6 +121,7 @@ Public Class frmFriendsGroups
                     Dim ret As Collections.Specialized.ListDictionary = MessagesClass.EditFriendGroups("add", gIDNum, groupnameform.txtUsername.Text, _
                                                                                                        "", 0UI, CheckState.Unchecked)
                     If ret.Item("success") <> "OK" Then
+                        Groups.Remove(groupnameform.txtUsername.Text)
                         If ret.Item("errmsg") <> "" Then
                             MsgBox(ret.Item("errmsg"))
                         Else
@@ -137,6 +138,7 @@ Public Class frmFriendsGroups
     End Sub
 
     Private Sub btnRename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRename.Click
+        If lstGroups.SelectedIndex < 0 Then Exit Sub
         Using groupnameform As New frmUsername
             'Getting old group info:
             Dim gName As String
@@ -155,7 +157,7 @@ Public Class frmFriendsGroups
                 Try
                     ' Add comes before Remove. If the new name already exists, including an
                     ' unchanged name, Add throws and the old entry stays in place.
-                    Groups.Add(groupnameform.txtUsername.Text, gID)
+                    Groups.Add(groupnameform.txtUsername.Text, Groups.Item(gName))
                     Groups.Remove(gName)
                     renamed = True
                 Catch argEx As ArgumentException
@@ -166,6 +168,9 @@ Public Class frmFriendsGroups
                     Dim ret As Collections.Specialized.ListDictionary = MessagesClass.EditFriendGroups("rename", gID, groupnameform.txtUsername.Text, _
                                                                                                        "", 0UI, CheckState.Unchecked)
                     If ret.Item("success") <> "OK" Then
+                        ' The server kept the old name, so the cache takes it back.
+                        Groups.Add(gName, Groups.Item(groupnameform.txtUsername.Text))
+                        Groups.Remove(groupnameform.txtUsername.Text)
                         If ret.Item("errmsg") <> "" Then
                             MsgBox(ret.Item("errmsg"))
                         Else
@@ -182,6 +187,7 @@ Public Class frmFriendsGroups
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
+        If lstGroups.SelectedIndex < 0 Then Exit Sub
         Dim gName As String
         gName = CType(lstGroups.Items.Item(lstGroups.SelectedIndex).Value, String)
         If MsgBox(String.Format("Are you sure you want to delete the {0} friend group?", gName), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
@@ -208,7 +214,7 @@ Public Class frmFriendsGroups
     End Sub
 
     Private Sub lstGroups_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstGroups.SelectedValueChanged
-        If lstGroups.Items.Count > 1 Then UpdateFriendsList()
+        If lstGroups.Items.Count > 0 Then UpdateFriendsList()
     End Sub
 
     Private Sub lstGroups_ItemCheck(ByVal sender As System.Object, ByVal e As DevExpress.XtraEditors.Controls.ItemCheckEventArgs) Handles lstGroups.ItemCheck
@@ -283,11 +289,13 @@ Public Class frmFriendsGroups
             End If
         Else
             'Friends Groups were correctly gotten!
+            ' Cleared before the count is read, so deleting the last group empties the form.
+            lstGroups.Items.Clear()
+            lstFriends.Items.Clear()
+            Groups.Clear()
             If ret.Item("frgrp_maxnum") <> "0" Then
                 'Fill the form!
                 Dim cs As CheckState
-                lstGroups.Items.Clear()
-                Groups.Clear()
                 Dim i As UInt32
                 ' Group numbers are the server's slot numbers 1..frgrp_maxnum. Slots with an empty
                 ' name are unused and skipped, so the numbers can have gaps.

@@ -90,4 +90,33 @@ Public Class GroupsTests
         Assert.Equal("fresh", server("frgrp_28_name"))
         Assert.Equal("fresh already exists as a group name. Try another name.", Ui.Messages.Last())
     End Sub
+
+    <Fact>
+    Public Sub OneGroupFailedRenameAndLastGroupDeleted()
+        Ui.Run(Sub()
+                   Ui.Login("alice", "secret")
+                   MessagesClass.EditFriendGroups("delete", 2UI, "", "", 0UI, CheckState.Unchecked)
+                   Dim groups As frmFriendsGroups = OpenGroups()
+                   ' The only group's members are listed at once.
+                   Assert.Equal({"bob"}, groups.lstFriends.CheckedItems.Cast(Of String)())
+
+                   ' A rename the server never gets leaves the group as it was.
+                   Dim url As String = MultiLJ.My.MySettings.Default.FlatInterfaceUrl
+                   MultiLJ.My.MySettings.Default("FlatInterfaceUrl") = "http://127.0.0.1:1/"
+                   NameDialog("Kin")
+                   groups.btnRename.PerformClick()
+                   MultiLJ.My.MySettings.Default("FlatInterfaceUrl") = url
+                   Assert.Equal({"Family"}, Names(groups.lstGroups))
+                   groups.btnShowFriends.Checked = True
+                   Assert.Equal({"bob"}, Names(groups.lstFriends))
+
+                   groups.btnDelete.PerformClick()
+                   Assert.Empty(groups.lstGroups.Items)
+                   Assert.Empty(groups.lstFriends.Items)
+                   Dim shown As Integer = Ui.Messages.Count
+                   groups.btnRename.PerformClick()
+                   groups.btnDelete.PerformClick()
+                   Assert.Equal(shown, Ui.Messages.Count)
+               End Sub)
+    End Sub
 End Class
