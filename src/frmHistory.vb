@@ -188,7 +188,7 @@ Public Class frmHistory
                 strEvent = lsdParsedBody.Item("events_" & intCount.ToString & "_eventtime") & "  |  " & HttpUtility.UrlDecode(CStr(lsdParsedBody.Item("events_" & intCount.ToString & "_event")))
                 strKey = CStr(lsdParsedBody.Item("events_" & intCount.ToString & "_itemid"))
                 lstEvents.Items.Add(strEvent)
-                ljEvents.Add(strEvent, strKey)
+                ljEvents.Item(strEvent) = strKey
             Next
         End If
     End Sub

@@ -110,4 +110,19 @@ Public Class HistoryTests
                      {entry("prop:opt_nocomments"), entry("prop:opt_preformatted"), entry("prop:opt_noemail"), entry("prop:hasscreened"),
                       entry("prop:taglist"), entry("prop:opt_screening")})
     End Sub
+
+    <Fact>
+    Public Sub PostSentTwiceIsListedTwice()
+        Ui.Run(Sub()
+                   Dim history As frmHistory = OpenHistory()
+                   For i As Integer = 1 To 2
+                       MessagesClass.PostEvent("Twice", "", "", "", "", "public", "", "", "<default>", False, False, False, False, "", "alice", False, New Date(2026, 12, 10, 8, 0, 0))
+                   Next
+                   history.btnGetList.PerformClick()
+                   Assert.Equal({"2026-12-10 08:00:00  |  Twice", "2026-12-10 08:00:00  |  Twice"}, Lines(history).Take(2))
+                   history.lstEvents.SelectedIndex = 1
+                   history.btnDelete.PerformClick()
+                   Assert.Equal({"2026-12-10 08:00:00  |  Twice", "2026-12-01 18:00:00  |  Friends only"}, Lines(history).Take(2))
+               End Sub)
+    End Sub
 End Class
