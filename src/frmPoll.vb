@@ -179,7 +179,7 @@ Public Class frmPoll
         If Valid() Then
             Dim strBuild As New StringBuilder()
             ' The name attribute is always written, so an empty name gives name=''.
-            strBuild.Append(String.Format("<lj-poll {0}", String.Format("name='{0}'", txtName.Text)))
+            strBuild.Append(String.Format("<lj-poll {0}", String.Format("name='{0}'", System.Web.HttpUtility.HtmlAttributeEncode(txtName.Text))))
             ' All maps to all and Friends maps to friends. Valid only rejects empty text, so any
             ' other typed text gives whovote=''.
             strBuild.Append(String.Format(" whovote='{0}'", IIf(cboVote.Text = "All", "all", IIf(cboVote.Text = "Friends", "friends", ""))))

@@ -193,7 +193,7 @@ Public Class PostTests
                            p.btnOk.PerformClick()
                            p.cboView.Text = "Just Me"
                            p.btnOk.PerformClick()
-                           p.txtName.Text = "vote"
+                           p.txtName.Text = "Bob's vote"
                            For Each type As String In {"Radio Buttons", "Check Boxes", "Dropdown Box"}
                                AddQuestion(Of frmPollOptions)(p, type, Sub(o)
                                                         o.txtQuestion.Text = type.Substring(0, 5)
@@ -231,7 +231,7 @@ Public Class PostTests
                            p.btnOk.PerformClick()
                        End Sub)
                    post.btnPoll.PerformClick()
-                   Assert.Equal("<lj-poll name='vote' whovote='friends' whoview='none'>" &
+                   Assert.Equal("<lj-poll name='Bob&#39;s vote' whovote='friends' whoview='none'>" &
                                 "<lj-pq type='radio'>Radio<lj-pi>Yes</lj-pi><lj-pi>No</lj-pi><lj-pi>Maybe</lj-pi></lj-pq>" &
                                 "<lj-pq type='scale' from='1' to='5' by='1'>Rate</lj-pq>" &
                                 "<lj-pq type='drop'>Dropd<lj-pi>Yes</lj-pi><lj-pi>No</lj-pi></lj-pq>" &
