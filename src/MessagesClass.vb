@@ -589,7 +589,10 @@ Public Class MessagesClass
                 sUserPicURL = returnDictionary(String.Format("pickwurl_{0}", i))
                 Dim webreq As WebRequest = WebRequest.Create(sUserPicURL)
                 Dim webresp As HttpWebResponse = DirectCast(webreq.GetResponse, HttpWebResponse)
-                Dim stream As System.IO.Stream = webresp.GetResponseStream()
+                ' The picture is copied to memory, which the image keeps, so the response can close.
+                Dim stream As New System.IO.MemoryStream()
+                webresp.GetResponseStream().CopyTo(stream)
+                webresp.Close()
                 Dim img As System.Drawing.Image = System.Drawing.Image.FromStream(stream)
                 frmParent.UserPics.Add(sUserPicName, img)
             Next
@@ -599,7 +602,9 @@ Public Class MessagesClass
             If returnDictionary("defaultpicurl") <> "" Then
                 Dim webreq As WebRequest = WebRequest.Create(returnDictionary("defaultpicurl"))
                 Dim webresp As HttpWebResponse = DirectCast(webreq.GetResponse, HttpWebResponse)
-                Dim stream As System.IO.Stream = webresp.GetResponseStream()
+                Dim stream As New System.IO.MemoryStream()
+                webresp.GetResponseStream().CopyTo(stream)
+                webresp.Close()
                 frmParent.defaultUserPic = System.Drawing.Image.FromStream(stream)
             End If
 

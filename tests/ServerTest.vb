@@ -17,8 +17,6 @@ Public MustInherit Class ServerTest
         _server = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" 0 1", exe)) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Dim url As String = _server.StandardOutput.ReadLine().Replace("listening on ", "")
         MultiLJ.My.MySettings.Default("FlatInterfaceUrl") = url & "interface/flat"
-        ' The program's app.config lifts the connection limit for the userpic downloads; this process has its own.
-        Net.ServicePointManager.DefaultConnectionLimit = 48
         ' frmPost reads its icons from the working directory, as the program's start command sets it.
         Environment.CurrentDirectory = output.FullName
         Ui.Reply = DialogResult.Yes
