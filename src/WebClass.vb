@@ -12,19 +12,19 @@ Public Class WebClass
             AddHandler webBrowser.DocumentCompleted, AddressOf Me.ContinueWebAuthenticate1
             webBrowser.Navigate("http://www.livejournal.com/logout.bml")
         Else
-            ContinueWebAuthenticate2()
+            ContinueWebAuthenticate2(Nothing, Nothing)
         End If
     End Sub
 
     Private Sub ContinueWebAuthenticate1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs)
         RemoveHandler webBrowser.DocumentCompleted, AddressOf Me.ContinueWebAuthenticate1
+        ' Login starts once the page that the logout post returns has loaded.
+        AddHandler webBrowser.DocumentCompleted, AddressOf Me.ContinueWebAuthenticate2
         webBrowser.Document.Forms(0).InvokeMember("submit")
-        ' Blocks this thread for 3 s so the logout post finishes before login starts.
-        Threading.Thread.Sleep(3000)
-        ContinueWebAuthenticate2()
     End Sub
 
-    Private Sub ContinueWebAuthenticate2()
+    Private Sub ContinueWebAuthenticate2(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs)
+        RemoveHandler webBrowser.DocumentCompleted, AddressOf Me.ContinueWebAuthenticate2
         webBrowser.Navigate("https://www.livejournal.com")
         AddHandler webBrowser.DocumentCompleted, AddressOf Me.ContinueWebAuthenticate3
         webBrowser.Navigate("https://www.livejournal.com/login.bml")
