@@ -20,7 +20,7 @@ Public Class CommClass
 
             ' The cookie is attached only when the parent form's FastServer flag is set.
             If frmParent.FastServer Then
-                Dim FastCookie As Cookie = New System.Net.Cookie("fastcookie", "ljfastserver=1")
+                Dim FastCookie As Cookie = New System.Net.Cookie("ljfastserver", "1")
                 ' CookieContainer.Add needs a domain, and this one matches the request host so the
                 ' cookie goes out.
                 FastCookie.Domain = "www.livejournal.com"

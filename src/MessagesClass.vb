@@ -257,7 +257,7 @@ Public Class MessagesClass
             message.Append(String.Format("&prop_adult_content={0}", adult))
         End If
         If mood <> "" Then
-            message.Append(String.Format("&prop_current_mood={0}", mood))
+            message.Append(String.Format("&prop_current_mood={0}", ConvertString(mood)))
         End If
         If moodid <> "" Then
             message.Append(String.Format("&prop_current_moodid={0}", moodid))
@@ -268,7 +268,7 @@ Public Class MessagesClass
             If userpic = "<default>" Then
                 message.Append("&prop_picture_keyword=")
             Else
-                message.Append(String.Format("&prop_picture_keyword={0}", userpic))
+                message.Append(String.Format("&prop_picture_keyword={0}", ConvertString(userpic)))
             End If
         End If
         If commentScreen = True Then
@@ -332,7 +332,7 @@ Public Class MessagesClass
         End Select
         If adult <> "<default>" Then message.Append(String.Format("&prop_adult_content={0}", adult))
         If mood <> "" Then
-            message.Append(String.Format("&prop_current_mood={0}", mood))
+            message.Append(String.Format("&prop_current_mood={0}", ConvertString(mood)))
         End If
         If moodid <> "" Then
             message.Append(String.Format("&prop_current_moodid={0}", moodid))
@@ -341,7 +341,7 @@ Public Class MessagesClass
             If userpic = "<default>" Then
                 message.Append("&prop_picture_keyword=")
             Else
-                message.Append(String.Format("&prop_picture_keyword={0}", userpic))
+                message.Append(String.Format("&prop_picture_keyword={0}", ConvertString(userpic)))
             End If
         End If
         ' Every option is sent explicitly as 0 or 1, and the tag list is sent even when empty, so
@@ -435,11 +435,11 @@ Public Class MessagesClass
             ' Add and rename send the same message. Setting a name on a group number creates the
             ' group or renames it.
             Case "add", "rename"
-                message.Append(String.Format("&efg_set_{0}_name={1}", groupnum, groupname))
+                message.Append(String.Format("&efg_set_{0}_name={1}", groupnum, ConvertString(groupname)))
             Case "delete"
                 message.Append(String.Format("&efg_delete_{0}=1", CStr(groupnum)))
             Case "public"
-                message.Append(String.Format("&efg_set_{0}_name={1}", CStr(groupnum), groupname))
+                message.Append(String.Format("&efg_set_{0}_name={1}", CStr(groupnum), ConvertString(groupname)))
                 ' An Indeterminate check state sends only the name and leaves the public flag
                 ' unchanged.
                 If isPublic = CheckState.Checked Then
