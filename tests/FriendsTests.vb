@@ -1,7 +1,7 @@
 Imports System.Drawing
 Imports MultiLJ
 
-''' <summary>Jobs 3, 4, 5, 6 and 13: the friends grid, its dialogs and the friends-page check.</summary>
+''' <summary>The friends grid, its dialogs and the friends-page check.</summary>
 Public Class FriendsTests
     Inherits ServerTest
 

@@ -1,7 +1,7 @@
 Imports System.Collections.Specialized
 Imports MultiLJ
 
-''' <summary>Job 11: friend groups, their numbers, public flags and members.</summary>
+''' <summary>Friend groups, their numbers, public flags and members.</summary>
 Public Class GroupsTests
     Inherits ServerTest
 

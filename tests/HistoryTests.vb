@@ -1,7 +1,7 @@
 Imports System.Collections.Specialized
 Imports MultiLJ
 
-''' <summary>Job 10: the history list, editing and deleting entries; the edit's security and options.</summary>
+''' <summary>The history list, editing and deleting entries; the edit's security and options.</summary>
 Public Class HistoryTests
     Inherits ServerTest
 

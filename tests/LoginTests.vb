@@ -1,6 +1,6 @@
 Imports MultiLJ
 
-''' <summary>Jobs 1, 2 and 14: start, log in (challenge-response) and web sign-in.</summary>
+''' <summary>Start, log in (challenge-response) and web sign-in.</summary>
 Public Class LoginTests
     Inherits ServerTest
 

@@ -2,7 +2,7 @@ Imports System.Collections.Specialized
 Imports System.Reflection
 Imports MultiLJ
 
-''' <summary>Jobs 7, 8 and 9: a new post, the formatting tools and the poll builder.</summary>
+''' <summary>A new post, the formatting tools and the poll builder.</summary>
 Public Class PostTests
     Inherits ServerTest
 

@@ -3,7 +3,7 @@ Imports System.Drawing
 Imports System.Reflection
 Imports MultiLJ
 
-''' <summary>The rules the jobs rest on: reply parsing, encoding, colours and the dialogs' checks.</summary>
+''' <summary>Reply parsing, encoding, colours and the dialogs' checks.</summary>
 Public Class RuleTests
 
     Private Shared Function Call_(ByVal name As String, ByVal arg As String) As Object

@@ -1,6 +1,6 @@
 Imports MultiLJ
 
-''' <summary>Job 12: the journal web window.</summary>
+''' <summary>The journal web window.</summary>
 Public Class WebTests
     Inherits ServerTest
 
