@@ -31,8 +31,8 @@ Public Class WebClass
     End Sub
 
     Private Sub ContinueWebAuthenticate3(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs)
-        webBrowser.Document.GetElementById("user").InnerText = frmParent.Username.ToString
-        webBrowser.Document.GetElementById("password").InnerText = frmParent.Password.ToString
+        webBrowser.Document.GetElementById("user").InnerText = frmParent.Username
+        webBrowser.Document.GetElementById("password").InnerText = frmParent.Password
         ' Removed before submitting so the page loaded after sign-in does not run this again.
         RemoveHandler webBrowser.DocumentCompleted, AddressOf Me.ContinueWebAuthenticate3
         webBrowser.Document.Forms(0).InvokeMember("submit")

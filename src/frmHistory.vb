@@ -168,7 +168,7 @@ Public Class frmHistory
     End Sub
     Sub GenerateList()
         ' The spin editor limits the count to 1–50, with 20 as the default.
-        Dim lsdParsedBody As Collections.Specialized.ListDictionary = MessagesClass.GetEventsList(txtLast.Text, chkBeforeDate.Checked, CDate(dtpBeforeDate.DateTime))
+        Dim lsdParsedBody As Collections.Specialized.ListDictionary = MessagesClass.GetEventsList(txtLast.Text, chkBeforeDate.Checked, dtpBeforeDate.DateTime)
         Dim strEvent, strKey As String
         If lsdParsedBody.Item("success") <> "OK" Then
             If lsdParsedBody.Item("errmsg") <> "" Then

@@ -30,7 +30,7 @@ Public Class frmWeb
 
         'Get address of link clicked
         Try
-            txtUrl.Text = webBrowser.Url.AbsoluteUri.ToString
+            txtUrl.Text = webBrowser.Url.AbsoluteUri
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try
