@@ -467,7 +467,6 @@ Public Class MessagesClass
     ''' requests to the server.
     ''' </summary>
     Public Shared Function GetLoginString(ByVal ljcall As String) As String
-        Dim mesg As String = ""
         Dim message As New System.Text.StringBuilder()
 
         Dim sUserName As String = frmParent.Username
@@ -486,8 +485,7 @@ Public Class MessagesClass
         message.Append(String.Format("&auth_response={0}", sResponse))
         message.Append("&ver=1")
 
-        mesg = message.ToString
-        Return mesg
+        Return message.ToString
     End Function
     Private Shared Function ComputeMD5(ByVal plainText As String) As String
         'returns MD5 hash of string

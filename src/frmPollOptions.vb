@@ -47,18 +47,14 @@ Public Class frmPollOptions
 
         Dim ns As XNamespace = ""
 
-        Dim Questions = New XElement(ns + "Question")
-        Questions.Add("")
-
-        Dim q As XElement
-
-        q = Questions
+        Dim question = New XElement(ns + "Question")
+        question.Add("")
 
         For j = 0 To grdOptions.RowCount - 1
-            q.Add(New XElement("Option", grdOptions.Rows(j).Cells("colOption").Value))
+            question.Add(New XElement("Option", grdOptions.Rows(j).Cells("colOption").Value))
         Next
 
-        Return q.ToString
+        Return question.ToString
 
     End Function
 
