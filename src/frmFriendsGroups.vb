@@ -29,7 +29,7 @@ Public Class frmFriendsGroups
     End Property
 
     Private Sub frmFriendsGroups_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim fgf As New Collections.Specialized.ListDictionary
+        Dim userByIndex As New Collections.Specialized.ListDictionary
 
         Dim result As Collections.Specialized.ListDictionary = MessagesClass.GetFriendsForGroups
 
@@ -47,13 +47,13 @@ Public Class frmFriendsGroups
             ' placeholder value, so the second pass can find the key by index. A repeated username
             ' makes Add throw ArgumentException.
             For i = 1 To CInt(result.Item("friend_count"))
-                fgf.Add(i, result.Item(String.Format("friend_{0}_user", i)))
+                userByIndex.Add(i, result.Item(String.Format("friend_{0}_user", i)))
                 Friends.Add(result.Item(String.Format("friend_{0}_user", i)), 1UI)
             Next
 
             ' The second pass replaces each placeholder with the server's group mask string.
             For i = 1 To CInt(result.Item("friend_count"))
-                Friends.Item(fgf.Item(i)) = result.Item(String.Format("friend_{0}_groupmask", i))
+                Friends.Item(userByIndex.Item(i)) = result.Item(String.Format("friend_{0}_groupmask", i))
             Next
         End If
 
@@ -79,10 +79,10 @@ Public Class frmFriendsGroups
                 'First, make a single-dimension array with the group number of each group
                 Dim allgroupnums As Array
                 allgroupnums = Array.CreateInstance(GetType(UInt32), Groups.Count)
-                Dim grops As Collections.ICollection = Groups.Values
+                Dim groupValues As Collections.ICollection = Groups.Values
                 Dim i As Integer
                 For i = 0 To allgroupnums.Length - 1
-                    allgroupnums.SetValue(grops(i)(0), i)
+                    allgroupnums.SetValue(groupValues(i)(0), i)
                 Next
                 'Sort these numbers and find the highest number up to 30 that is not in the list
                 Array.Sort(allgroupnums)
@@ -321,7 +321,7 @@ Public Class frmFriendsGroups
     Private Sub UpdateFriendsList()
         Dim s As String
         ' Element (1) is 2^n + 1, so the test below requires both bit 0 and bit n.
-        Dim gID As UInt32 = CType(Groups.Item(lstGroups.Items.Item(lstGroups.SelectedIndex).Value)(1), UInt32)
+        Dim memberMask As UInt32 = CType(Groups.Item(lstGroups.Items.Item(lstGroups.SelectedIndex).Value)(1), UInt32)
 
         lstFriends.Items.Clear()
 
@@ -330,9 +330,9 @@ Public Class frmFriendsGroups
             If s <> "" Then
                 Dim m As UInt32
                 m = CType(s, UInt32)
-                ' For group 3 (gID 9), mask 9 matches and is shown checked. Mask 8 lacks bit 0 and
-                ' does not match.
-                If (m And gID) = gID Then
+                ' For group 3 (member mask 9), mask 9 matches and is shown checked. Mask 8 lacks
+                ' bit 0 and does not match.
+                If (m And memberMask) = memberMask Then
                     lstFriends.Items.Add(u, CheckState.Checked)
                 Else
                     If Not btnShowFriends.Checked Then

@@ -197,24 +197,24 @@ Public Class frmPoll
                         Dim results = From opt In doc.<Option> Select opt
                         strBuild.Append("<lj-pq type='radio'>")
                         strBuild.Append(grdQuestions.Rows(i).Cells("colQuestion").Value)
-                        For Each resulto As XElement In results
-                            strBuild.Append(String.Format("<lj-pi>{0}</lj-pi>", resulto.Value))
+                        For Each pollItem As XElement In results
+                            strBuild.Append(String.Format("<lj-pi>{0}</lj-pi>", pollItem.Value))
                         Next
                         strBuild.Append("</lj-pq>")
                     Case "Check Boxes"
                         Dim results = From opt In doc.<Option> Select opt
                         strBuild.Append("<lj-pq type='check'>")
                         strBuild.Append(grdQuestions.Rows(i).Cells("colQuestion").Value)
-                        For Each resulto As XElement In results
-                            strBuild.Append(String.Format("<lj-pi>{0}</lj-pi>", resulto.Value))
+                        For Each pollItem As XElement In results
+                            strBuild.Append(String.Format("<lj-pi>{0}</lj-pi>", pollItem.Value))
                         Next
                         strBuild.Append("</lj-pq>")
                     Case "Dropdown Box"
                         Dim results = From opt In doc.<Option> Select opt
                         strBuild.Append("<lj-pq type='drop'>")
                         strBuild.Append(grdQuestions.Rows(i).Cells("colQuestion").Value)
-                        For Each resulto As XElement In results
-                            strBuild.Append(String.Format("<lj-pi>{0}</lj-pi>", resulto.Value))
+                        For Each pollItem As XElement In results
+                            strBuild.Append(String.Format("<lj-pi>{0}</lj-pi>", pollItem.Value))
                         Next
                         strBuild.Append("</lj-pq>")
                     Case "Text Entry"
