@@ -616,16 +616,16 @@ Public Class MessagesClass
 
         'clear access column
         For rowctr As Integer = 0 To frmParent.grdFriends.RowCount - 1
-            frmParent.grdFriends.Item(8, rowctr).Value = ""
+            frmParent.grdFriends.Item("colAccess", rowctr).Value = ""
         Next
 
         For i As Integer = 1 To nCount
             sAccessItem = returnDictionary(String.Format("access_{0}", i))
             For nRowCtr As Integer = 0 To frmParent.grdFriends.RowCount - 1
-                ' Access names are matched against column 3. Only the first matching row is
-                ' marked.
-                If sAccessItem = frmParent.grdFriends.Item(3, nRowCtr).Value Then
-                    frmParent.grdFriends.Item(8, nRowCtr).Value = "*"
+                ' Access names are matched against the username column. Only the first matching
+                ' row is marked.
+                If sAccessItem = frmParent.grdFriends.Item("colUsername", nRowCtr).Value Then
+                    frmParent.grdFriends.Item("colAccess", nRowCtr).Value = "*"
                     Exit For
                 End If
             Next
